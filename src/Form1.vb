@@ -38,7 +38,7 @@ Public Class Form1
                 ret = PSBOXIO(did, comp, area, no, id, i, sw, dat)
                 ' Codes 0 and 2 through 5 both count as a box answering on this port.
                 If ret = 0 Or (ret >= 2 And ret <= 5) Then
-                    Cechk_box(i)
+                    Check_box(i)
                     Exit Sub
                 End If
             Next i
@@ -50,7 +50,7 @@ Public Class Form1
         End Try
     End Sub
 
-    Public Sub Cechk_box(ByVal PortNo As Object)
+    Public Sub Check_box(ByVal PortNo As Object)
         did = &HD05
         comp = &H115B
         area = &H1234
